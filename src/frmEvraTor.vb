@@ -27,6 +27,7 @@ Public Class frmEvraTor
         ' Connected means a Database object exists and its connection is open.
         Dim Connected As Boolean = ((AS400 IsNot Nothing) AndAlso AS400.IsOpen)
 
+        mnuAppFileSignOff.Enabled = Connected
         mnuAppEmployees.Visible = Connected
         mnuAppEmployeesHub.Enabled = Connected
         mnuAppPrint.Enabled = Connected

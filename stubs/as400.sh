@@ -13,6 +13,8 @@ if [ ! -d $DATA ]; then
     install -d -o postgres $DATA
     runuser -u postgres -- $BIN/initdb -D $DATA --auth-local=trust --auth-host=scram-sha-256 >/dev/null
 fi
+# Debian's own cluster, where one runs, would hold the port.
+pg_ctlcluster 15 main stop 2>/dev/null || true
 runuser -u postgres -- $BIN/pg_ctl status -D $DATA >/dev/null ||
     runuser -u postgres -- $BIN/pg_ctl start -w -D $DATA -l $DATA/log -o "-c listen_addresses=localhost -k /tmp"
 if ! sql -c '' 2>/dev/null; then

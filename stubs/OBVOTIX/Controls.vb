@@ -93,6 +93,11 @@ Public Class OBVOTIXSessionTools
         End If
     End Sub
 
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then tmrIdle.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+
     ''' <summary>Closes the program's other open windows.</summary>
     Public Sub KillChildProcesses(ByVal Parent As Form)
         For Each frm As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Parent).ToList()

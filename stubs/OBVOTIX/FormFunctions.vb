@@ -42,7 +42,7 @@ Public Class ContextMenuFunctions
     End Sub
 End Class
 
-''' <summary>Gives ParentForm the ContextMenuStrip that shares this component's container.</summary>
+''' <summary>Gives ParentForm the ContextMenuStrip that the designer made beside this component.</summary>
 Public Class OBVOTIXMenuManagement
     Inherits System.ComponentModel.Component
     Implements System.ComponentModel.ISupportInitialize
@@ -57,8 +57,10 @@ Public Class OBVOTIXMenuManagement
     End Sub
 
     Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
-        For Each Menu As ContextMenuStrip In Container.Components.OfType(Of ContextMenuStrip)()
-            ParentForm.ContextMenuStrip = Menu
+        ' Mono's ContextMenuStrip(IContainer) does not join the container, so the menu is looked
+        ' for among the form's own fields, where the designer keeps every component it made.
+        For Each Field As Reflection.FieldInfo In ParentForm.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If Field.FieldType Is GetType(ContextMenuStrip) Then ParentForm.ContextMenuStrip = Field.GetValue(ParentForm)
         Next
     End Sub
 End Class
