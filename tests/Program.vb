@@ -53,11 +53,14 @@ Public Module Program
         If Connection.Database.Session IsNot Nothing Then Connection.Database.Session.Close()
     End Sub
 
+    ''' <summary>Runs SQL on a connection of its own, leaving the program's session as it was.</summary>
     Public Function Run(ByVal SQL As String, ByVal ParamArray Values() As Object) As DataTable
+        Dim Session As Connection.Database = Connection.Database.Session
         Dim Admin As New Connection.Database(True)
         Admin.Open("TESTER", "secret", False)
         Run = Admin.Query(SQL, Values)
         Admin.Close()
+        Connection.Database.Session = Session
     End Function
 End Module
 
@@ -98,13 +101,10 @@ End Class
 Public Module Data
     ''' <summary>Employees, codes and hours of the tests' own, on the stand-in server.</summary>
     Public Sub Seed()
-        Dim Admin As New Connection.Database(True)
-        Admin.Open("TESTER", "secret", False)
-        Admin.Execute("DELETE FROM galemp.emphrs; DELETE FROM galemp.empmst; DELETE FROM galemp.empdpt; DELETE FROM galemp.empjob; DELETE FROM galemp.empuns;
+        Run("DELETE FROM galemp.emphrs; DELETE FROM galemp.empmst; DELETE FROM galemp.empdpt; DELETE FROM galemp.empjob; DELETE FROM galemp.empuns;
             INSERT INTO galemp.empdpt VALUES ('ACC', 'Accounting'); INSERT INTO galemp.empjob VALUES ('CLK', 'Clerk'); INSERT INTO galemp.empuns VALUES ('L12', 'Local 12');
             INSERT INTO galemp.empmst VALUES (101, 'Testa', 'Ann', 'ACC', 'CLK', 'L12'), (102, 'Tester', 'Bob', 'ACC', NULL, NULL), (103, 'Zed', 'Cy', NULL, NULL, NULL);
             INSERT INTO galemp.emphrs VALUES (101, '2026-12-01', 8), (101, '2026-12-02', 7.5), (102, '2026-11-30', 4);")
-        Admin.Close()
     End Sub
 
     Public Function Count(ByVal File As String) As Integer
