@@ -64,7 +64,7 @@ Namespace Technical
 
         Private Sub btnSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSave.Click
             Try
-                Validate()
+                grdRows.EndEdit()
                 Adapter.Update(Rows)
                 Close()
             Catch ex As Exception
