@@ -58,12 +58,13 @@ Public Class EmployeeTests
     Public Sub ReportsUseTheChosenFont()
         Dim Main As frmEvraTor = SignOn()
         Dim Chosen As String = Nothing
-        Using Answer As New Dialogs(New Action(Of Form)(Sub(f)
-                                                           Dim Fonts As ListBox = f.Controls.OfType(Of ListBox)().Last()
-                                                           Fonts.SelectedIndex = (Fonts.SelectedIndex + 1) Mod Fonts.Items.Count
-                                                           Chosen = Fonts.Text
-                                                           f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                                       End Sub))
+        Dim Answering As Action(Of Form) = Sub(f)
+            Dim Fonts As ListBox = f.Controls.OfType(Of ListBox)().Last()
+            Fonts.SelectedIndex = (Fonts.SelectedIndex + 1) Mod Fonts.Items.Count
+            Chosen = Fonts.Text
+            Press(f, "OK")
+        End Sub
+        Using Answer As New Dialogs(Answering)
             Main.mnuAppTechnicalOtherHTMLPrefs.PerformClick()
             Main.mnuAppPrintReportsEmployee.PerformClick()
         End Using
@@ -76,10 +77,11 @@ Public Class EmployeeTests
         Dim TimeClock As String = Path.Combine(Path.GetTempPath(), "timeclock.csv")
         File.WriteAllLines(TimeClock, {"103,2026-12-03,6.25", "999,2026-12-03,6"})
         Dim Main As frmEvraTor = SignOn()
-        Using Answer As New Dialogs(New Action(Of Form)(Sub(f)
-                                                           f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).Last().Text = TimeClock
-                                                           f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
-                                                       End Sub))
+        Dim Answering As Action(Of Form) = Sub(f)
+            f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).Last().Text = TimeClock
+            Press(f, "Open")
+        End Sub
+        Using Answer As New Dialogs(Answering)
             Main.mnuAppTechnicalUtilitiesImportHours.PerformClick()
             Assert.Contains("1 lines were imported, 1 refused", Answer.Said.Last())
         End Using

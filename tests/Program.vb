@@ -1,11 +1,13 @@
 ''' <summary>Starts the program as it starts itself, signs on behind the licence check, and answers its dialogs.</summary>
 Public Module Program
+    Public Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+
     ''' <summary>The main form that My.Application makes, shown.</summary>
     Public Function Start() As frmEvraTor
+        Setting("Server", "SystemName", Nothing)
         Dim App As New OBVOTIX.EmployeeManagement.My.MyApplication
-        Dim Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        GetType(OBVOTIX.EmployeeManagement.My.MyApplication).GetMethod("OnCreateMainForm", Flags).Invoke(App, Nothing)
-        Dim Main As frmEvraTor = GetType(OBVOTIX.EmployeeManagement.My.MyApplication).GetProperty("MainForm", Flags).GetValue(App)
+        GetType(OBVOTIX.EmployeeManagement.My.MyApplication).GetMethod("OnCreateMainForm", Hidden).Invoke(App, Nothing)
+        Dim Main As frmEvraTor = GetType(OBVOTIX.EmployeeManagement.My.MyApplication).GetProperty("MainForm", Hidden).GetValue(App)
         Main.Show()
         Pump()
         Return Main
@@ -18,8 +20,8 @@ Public Module Program
         Assert.True(AS400.Open(UserID, "secret", False))
         Main.log.Database = AS400
         Main.SessionTool.Database = AS400
-        GetType(frmEvraTor).GetField("AS400", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Main, AS400)
-        GetType(frmEvraTor).GetMethod("SecureMenus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, Nothing)
+        GetType(frmEvraTor).GetField("AS400", Hidden).SetValue(Main, AS400)
+        GetType(frmEvraTor).GetMethod("SecureMenus", Hidden).Invoke(Main, Nothing)
         Main.SessionTool.Visible = True
         Main.log.Enabled = False
         Main.log.Visible = False
@@ -42,6 +44,10 @@ Public Module Program
         CType(Main.log.Controls("btnSignOn"), Button).PerformClick()
     End Sub
 
+    Public Sub Press(ByVal Dialog As Form, ByVal Text As String)
+        Dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = Text).PerformClick()
+    End Sub
+
     Public Function Other(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T).FirstOrDefault()
     End Function
@@ -55,6 +61,7 @@ Public Module Program
 
     ''' <summary>Runs SQL on a connection of its own, leaving the program's session as it was.</summary>
     Public Function Run(ByVal SQL As String, ByVal ParamArray Values() As Object) As DataTable
+        Setting("Server", "SystemName", Nothing)
         Dim Session As Connection.Database = Connection.Database.Session
         Dim Admin As New Connection.Database(True)
         Admin.Open("TESTER", "secret", False)
@@ -79,7 +86,7 @@ Public Class Dialogs
 
     Private Sub Clock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Clock.Tick
         For Each Dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToList()
-            Dim Message As Reflection.FieldInfo = Dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim Message As Reflection.FieldInfo = Dialog.GetType().GetField("msgbox_text", Hidden)
             Said.Add(Dialog.Text & ": " & If(Message Is Nothing, String.Join(" ", Dialog.Controls.Cast(Of Control).Select(Function(c) c.Text)), Message.GetValue(Dialog)))
             Dim Answer As Object = If(Answers.Count = 0, DialogResult.OK, Answers.Dequeue())
             If TypeOf Answer Is String Then

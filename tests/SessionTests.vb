@@ -37,7 +37,7 @@ Public Class SessionTests
     <Fact>
     Public Sub OnlyAChangedServerForcesPropagation()
         Dim Main As frmEvraTor = Start()
-        Dim Forced As Reflection.FieldInfo = GetType(frmEvraTor).GetField("ForcePropagate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim Forced As Reflection.FieldInfo = GetType(frmEvraTor).GetField("ForcePropagate", Hidden)
         Setting("Server", "SystemName", Nothing)
         Using Answer As New Dialogs(DialogResult.Cancel, "localhost", "as400.example")
             Main.mnuAppTechnicalOtherServerSettings.PerformClick()

@@ -28,11 +28,12 @@ Public Class StartTests
     <Fact>
     Public Sub AboutShowsTheProgramAndClosesFromItsFileMenu()
         Dim Shown As String = Nothing
-        Using Answer As New Dialogs(New Action(Of Form)(Sub(f)
-                                                           Dim About As frmAbout = f
-                                                           Shown = About.Text & About.sysAbout.Controls("lblInfo").Text & About.mnuAppHelpEMail.Enabled & About.mnuAppHelpOnlineSupport.Enabled
-                                                           About.mnuAppFileExit.PerformClick()
-                                                       End Sub))
+        Dim Answering As Action(Of Form) = Sub(f)
+            Dim About As frmAbout = f
+            Shown = About.Text & About.sysAbout.Controls("lblInfo").Text & About.mnuAppHelpEMail.Enabled & About.mnuAppHelpOnlineSupport.Enabled
+            About.mnuAppFileExit.PerformClick()
+        End Sub
+        Using Answer As New Dialogs(Answering)
             Start().mnuAppHelpAbout.PerformClick()
         End Using
         Assert.StartsWith("About PC/JIMS-Employee Management", Shown)

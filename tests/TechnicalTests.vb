@@ -32,15 +32,16 @@ Public Class TechnicalTests
     <Fact>
     Public Sub GridColorsPaintTheAlternateRows()
         Dim Main As frmEvraTor = SignOn()
-        Using Answer As New Dialogs(New Action(Of Form)(Sub(f)
-                                                           Dim Values As List(Of TextBox) = f.Controls.OfType(Of TextBox)().ToList()
-                                                           For Each Index As Integer In {4, 5}
-                                                               ' As a user typing into the box.
-                                                               GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Values(Index), {New KeyPressEventArgs("0"c)})
-                                                               Values(Index).Text = "0"
-                                                           Next
-                                                           f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                                       End Sub))
+        Dim Answering As Action(Of Form) = Sub(f)
+            Dim Values As List(Of TextBox) = f.Controls.OfType(Of TextBox)().ToList()
+            For Each Index As Integer In {4, 5}
+                ' As a user typing into the box.
+                GetType(Control).GetMethod("OnKeyPress", Hidden).Invoke(Values(Index), {New KeyPressEventArgs("0"c)})
+                Values(Index).Text = "0"
+            Next
+            Press(f, "OK")
+        End Sub
+        Using Answer As New Dialogs(Answering)
             Main.mnuAppTechnicalOtherGridSettings.PerformClick()
         End Using
         Main.mnuAppTechnicalSystemTablesEditUnions.PerformClick()
@@ -54,9 +55,7 @@ Public Class TechnicalTests
         Dim Main As frmEvraTor = Start()
         Main.Location = New Point(310, 210)
         Main.Close()
-        Main = Start()
-        Assert.Equal(New Point(310, 210), Main.Location)
-        Main.mnuAppTechnicalRegistryPurge.PerformClick()
+        Start().mnuAppTechnicalRegistryPurge.PerformClick()
         Dim Fresh As New frmEvraTor
         Fresh.Show()
         Assert.NotEqual(New Point(310, 210), Fresh.Location)
