@@ -1,9 +1,5 @@
 Public Class EmployeeTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ProgramTests
 
     Private Shared Sub Search(ByVal Found As Hub, ByVal LastName As String)
         Found.Controls("txtLastName").Text = LastName

@@ -71,6 +71,15 @@ Public Module Program
     End Function
 End Module
 
+''' <summary>Closes what each test left open.</summary>
+Public MustInherit Class ProgramTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+End Class
+
 ''' <summary>Answers each dialog that the program opens, in turn, and keeps what each said.</summary>
 Public Class Dialogs
     Implements IDisposable

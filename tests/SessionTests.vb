@@ -1,9 +1,5 @@
 Public Class SessionTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ProgramTests
 
     <Fact>
     Public Sub RefusedSignOnsKeepTheLoginAndSayWhy()
@@ -38,7 +34,6 @@ Public Class SessionTests
     Public Sub OnlyAChangedServerForcesPropagation()
         Dim Main As frmEvraTor = Start()
         Dim Forced As Reflection.FieldInfo = GetType(frmEvraTor).GetField("ForcePropagate", Hidden)
-        Setting("Server", "SystemName", Nothing)
         Using Answer As New Dialogs(DialogResult.Cancel, "localhost", "as400.example")
             Main.mnuAppTechnicalOtherServerSettings.PerformClick()
             Main.mnuAppTechnicalOtherServerSettings.PerformClick()

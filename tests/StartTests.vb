@@ -1,9 +1,5 @@
 Public Class StartTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ProgramTests
 
     <Fact>
     Public Sub StartsSignedOffWithTheToolbarReportsAndThePopup()

@@ -1,9 +1,5 @@
 Public Class TechnicalTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ProgramTests
 
     <Theory>
     <InlineData(0, "EMPDPT")>
