@@ -65,6 +65,14 @@ Namespace Technical
         Private Sub btnSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSave.Click
             Try
                 grdRows.EndEdit()
+                ' Mono's grid leaves the row typed into its new row pending in the view, and adds a
+                ' blank row of its own when its new row is clicked.
+                For Each Row As DataRowView In Rows.DefaultView.Cast(Of DataRowView).ToList()
+                    Row.EndEdit()
+                Next
+                For Each Blank As DataRow In Rows.Select("", "", DataViewRowState.Added).Where(Function(r) r.ItemArray.All(Function(v) IsDBNull(v))).ToList()
+                    Rows.Rows.Remove(Blank)
+                Next
                 Adapter.Update(Rows)
                 Close()
             Catch ex As Exception
