@@ -101,9 +101,7 @@ Public Class frmEvraTor
     Private Sub mnuAppEmployeesHub_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAppEmployeesHub.Click
         StartMenuOption()
 
-        Dim h As Hub = New Hub
         Hub.Search()
-        h = Nothing
 
         EndMenuOption()
     End Sub
