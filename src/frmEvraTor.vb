@@ -311,7 +311,7 @@ Public Class frmEvraTor
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub SessionTool_TimeOut1(ByVal sender As Object, ByVal e As System.EventArgs) Handles SessionTool.TimeOut
+    Private Sub SessionTool_TimeOut(ByVal sender As Object, ByVal e As System.EventArgs) Handles SessionTool.TimeOut
         ' The flag must be set before Close so that FormClosing and the sign-off in FormClosed
         ' skip the open-window check. Child windows are killed first for the same reason.
         Me.InactivityShutdown = True
