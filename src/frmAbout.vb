@@ -5,15 +5,15 @@ Public Class frmAbout
     End Sub
 
     Private Sub mnuAppHelpEMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAppHelpEMail.Click
-        Me.Cursor = Cursors.WaitCursor()
+        Me.Cursor = Cursors.WaitCursor
         Contact.SendEMail()
-        Me.Cursor = Cursors.Default()
+        Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub mnuAppHelpOnlineSupport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAppHelpOnlineSupport.Click
-        Me.Cursor = Cursors.WaitCursor()
+        Me.Cursor = Cursors.WaitCursor
         Contact.GotoWeb("http://www.goodinassociates.example")
-        Me.Cursor = Cursors.Default()
+        Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
