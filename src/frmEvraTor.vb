@@ -25,7 +25,7 @@ Public Class frmEvraTor
 
     Private Sub SecureMenus()
         ' Connected means a Database object exists and its connection is open.
-        Dim Connected As Boolean = ((AS400 IsNot Nothing) AndAlso AS400.IsOpen)
+        Dim Connected As Boolean = AS400 IsNot Nothing AndAlso AS400.IsOpen
 
         mnuAppFileSignOff.Enabled = Connected
         mnuAppEmployees.Visible = Connected
