@@ -15,8 +15,11 @@ if [ ! -d $DATA ]; then
 fi
 # Debian's own cluster, where one runs, would hold the port.
 pg_ctlcluster 15 main stop 2>/dev/null || true
-runuser -u postgres -- $BIN/pg_ctl status -D $DATA >/dev/null ||
+# A server that ended with the machine leaves its lock files, and their PID may be another process's now.
+if ! $BIN/pg_isready -q -h /tmp; then
+    rm -f $DATA/postmaster.pid /tmp/.s.PGSQL.5432.lock
     runuser -u postgres -- $BIN/pg_ctl start -w -D $DATA -l $DATA/log -o "-c listen_addresses=localhost -k /tmp"
+fi
 if ! sql -c '' 2>/dev/null; then
     runuser -u postgres -- $BIN/createdb -h /tmp as400
     sql < src/GALEMP.sql
